@@ -53,9 +53,11 @@ Public Module Site
         Return CLng(Execute("SELECT COUNT(*) FROM HostTypes WHERE HostType = @Value", hostType))
     End Function
 
+    ' The site's own connection string, read once from src/Web.config.
+    Private ReadOnly ConnectionString As String = XDocument.Load(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "src", "Web.config")).
+        Descendants("connectionStrings").Elements("add").First().Attribute("connectionString").Value
+
     Private Function Execute(sql As String, value As String, Optional role As String = Nothing) As Object
-        Dim config As XDocument = XDocument.Load(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "src", "Web.config"))
-        Dim connectionString As String = config.Descendants("connectionStrings").Elements("add").First().Attribute("connectionString").Value
         Using connection As New NpgsqlConnection(connectionString)
             connection.Open()
             Using command As New NpgsqlCommand(sql, connection)

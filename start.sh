@@ -49,6 +49,7 @@ http {
 NGINX
 
 fastcgi-mono-server4 /applications=/:"$PWD/src" /socket=tcp:127.0.0.1:$FCGI_PORT &
-trap 'kill $! 2> /dev/null' EXIT
+fastcgi=$!
+trap 'kill $fastcgi 2> /dev/null' EXIT
 echo "Serving http://127.0.0.1:$PORT/admin/hostsoperatingsystems/addhosttype.aspx"
 nginx -c "$run/nginx.conf" -p "$run"

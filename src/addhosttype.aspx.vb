@@ -7,16 +7,17 @@ Partial Class admin_hostsoperatingsystems_addhosttype
 #Region "Page Events"
     Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles Me.Load
 
-        ' Setup runs only on the first request, not on save or cancel postbacks.
+        ' The session and role checks run on every request, save and cancel postbacks included.
+        Passwordstate.Common.QuerySessionStatus(Page.Request.Url.AbsolutePath)
+
+        ' Passing True ends the response here, so a user without the role never reaches the
+        ' setup or the click handlers.
+        If Not Passwordstate.SecurityAdmin.QueryIfSecurityAdminRole("PS Host Types & Operating Systems") Then Response.Redirect("/error/nonsecurityadmin.aspx", True)
+
+        ' Setup runs only on the first request.
         If Page.IsPostBack = False Then
 
-            Passwordstate.Common.QuerySessionStatus(Page.Request.Url.AbsolutePath)
-
             litHead.Text = Environment.NewLine & Passwordstate.Common.ReturnCSSStyling()
-
-            ' Passing True ends the response here, so a user without the role never reaches the
-            ' focus call.
-            If Not Passwordstate.SecurityAdmin.QueryIfSecurityAdminRole("PS Host Types & Operating Systems") Then Response.Redirect("/error/nonsecurityadmin.aspx", True)
 
             HostType.Focus()
 

@@ -1,4 +1,5 @@
 Imports System.Net
+Imports System.Net.Http
 Imports Xunit
 
 Public Class PageTests
@@ -53,6 +54,19 @@ Public Class PageTests
         response = PostBack(browser, "CancelButton", cancelled)
         Assert.Equal("/admin/hostsoperatingsystems/default.aspx", response.Headers.Location.OriginalString)
         Assert.Equal(0, CountHostTypes(cancelled))
+    End Sub
+
+    <Fact>
+    Public Sub SaveFromVisitorWithoutSessionOrRoleStoresNothing()
+        Dim expected As New Dictionary(Of HttpClient, String) From {
+            {NewBrowser(), "/logon.aspx?ReturnURL=%2fadmin%2fhostsoperatingsystems%2faddhosttype.aspx"},
+            {SignedInWith(), "/error/nonsecurityadmin.aspx"}}
+        For Each poster In expected.Keys
+            Dim hostType = NewId("Type ")
+            Dim response = PostBack(SignedInWith(PageRole), "SaveButton", hostType, poster)
+            Assert.Equal(expected(poster), response.Headers.Location.OriginalString)
+            Assert.Equal(0, CountHostTypes(hostType))
+        Next
     End Sub
 
     <Fact>

@@ -37,8 +37,9 @@ Public Module Site
         Return browser
     End Function
 
-    ' Opens the page, then posts it back as the browser does when the named link is clicked.
-    Public Function PostBack(browser As HttpClient, eventTarget As String, hostType As String) As HttpResponseMessage
+    ' Opens the page, then posts it back as the browser does when the named link is clicked; with a
+    ' poster, that other browser sends the form.
+    Public Function PostBack(browser As HttpClient, eventTarget As String, hostType As String, Optional poster As HttpClient = Nothing) As HttpResponseMessage
         Dim page As String = browser.GetStringAsync(PagePath).Result
         Dim fields As New Dictionary(Of String, String)
         For Each field As Match In Regex.Matches(page, "<input type=""hidden"" name=""([^""]+)"" id=""[^""]*"" value=""([^""]*)""")
@@ -46,7 +47,7 @@ Public Module Site
         Next
         fields("__EVENTTARGET") = eventTarget
         fields("HostType") = hostType
-        Return browser.PostAsync(PagePath, New FormUrlEncodedContent(fields)).Result
+        Return If(poster, browser).PostAsync(PagePath, New FormUrlEncodedContent(fields)).Result
     End Function
 
     Public Function CountHostTypes(hostType As String) As Long

@@ -32,6 +32,7 @@ Partial Class admin_hostsoperatingsystems_addhosttype
     End Sub
 
     Protected Sub SaveButton_Click(sender As Object, e As System.EventArgs) Handles SaveButton.Click
+        If Not Page.IsValid Then Exit Sub
         Passwordstate.HostType.AddHostType(Me.HostType.Text)
         Response.Redirect("default.aspx")
     End Sub

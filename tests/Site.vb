@@ -59,7 +59,7 @@ Public Module Site
         Descendants("connectionStrings").Elements("add").First().Attribute("connectionString").Value
 
     Private Function Execute(sql As String, value As String, Optional role As String = Nothing) As Object
-        Using connection As New NpgsqlConnection(connectionString)
+        Using connection As New NpgsqlConnection(ConnectionString)
             connection.Open()
             Using command As New NpgsqlCommand(sql, connection)
                 command.Parameters.AddWithValue("Value", value)

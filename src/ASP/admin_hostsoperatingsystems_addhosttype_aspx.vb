@@ -114,20 +114,13 @@ Namespace ASP
             Dim head As New HtmlHead("head")
             Head1 = head
             head.ID = "Head1"
-            Dim link As HtmlLink = Me.__BuildControl__control3()
-            Dim scripts As LiteralControl
-            Dim title As HtmlTitle
-            Dim literal As Literal
             ' Children render in the order added: stylesheet link, scripts, title, then litHead
             ' last in the head.
             Dim parser As IParserAccessor = head
-            parser.AddParsedSubObject(link)
-            scripts = Me.__BuildControl__control4()
-            parser.AddParsedSubObject(scripts)
-            title = Me.__BuildControl__control5()
-            parser.AddParsedSubObject(title)
-            literal = Me.__BuildControllitHead()
-            parser.AddParsedSubObject(literal)
+            parser.AddParsedSubObject(Me.__BuildControl__control3())
+            parser.AddParsedSubObject(Me.__BuildControl__control4())
+            parser.AddParsedSubObject(Me.__BuildControl__control5())
+            parser.AddParsedSubObject(Me.__BuildControllitHead())
             Me.__PageInspector_SetTraceData(New Object() {head, Nothing, 291, 357, False})
             Return head
         End Function
@@ -247,9 +240,8 @@ Namespace ASP
             control.ApplyStyleSheetSkin(Me)
             control.ID = "SaveButton"
             control.CssClass = "stLink2"
-            Dim text As LiteralControl = Me.__BuildControl__control13()
             Dim parser As IParserAccessor = control
-            parser.AddParsedSubObject(text)
+            parser.AddParsedSubObject(Me.__BuildControl__control13())
             Me.__PageInspector_SetTraceData(New Object() {control, Nothing, 2347, 87, False})
             Return control
         End Function
@@ -278,9 +270,8 @@ Namespace ASP
             ' Cancel posts back without running the required-field check, so it still works while
             ' HostType is empty.
             control.CausesValidation = False
-            Dim text As LiteralControl = Me.__BuildControl__control15()
             Dim parser As IParserAccessor = control
-            parser.AddParsedSubObject(text)
+            parser.AddParsedSubObject(Me.__BuildControl__control15())
             Me.__PageInspector_SetTraceData(New Object() {control, Nothing, 2456, 116, False})
             Return control
         End Function

@@ -15,6 +15,8 @@ if [ -n "$missing" ]; then
     DEBIAN_FRONTEND=noninteractive apt-get install -y $missing
 fi
 
+# A socket lock file left by a server that is no longer running (a restored machine) stops the start.
+service postgresql status > /dev/null || rm -f /var/run/postgresql/.s.PGSQL.*.lock
 service postgresql start
 admin() { runuser -u postgres -- psql -v ON_ERROR_STOP=1 -tAc "$1"; }
 [ -n "$(admin "SELECT 1 FROM pg_roles WHERE rolname = 'hostsadmin'")" ] || admin "CREATE ROLE hostsadmin LOGIN PASSWORD 'hostsadmin'"
